@@ -129,6 +129,24 @@ Public Class CLEMGARTI
     Return ArtiSalva()
   End Function
 
+  ''' <summary>Stock, committed and ordered quantities of the article over all warehouses (ARTPRO).</summary>
+  Public Function ArtiProgressiviTotali(ByVal strCodart As String) As Double()
+    Dim rPro() As DataRow = oCld.Righe("ARTPRO", strDittaCorrente, "ap_codart", strCodart)
+    Return {"ap_esist", "ap_impeg", "ap_ordin"}.Select(Function(c) rPro.Sum(Function(r) NTSCDbl(r(c)))).ToArray
+  End Function
+
+  ''' <summary>The sale price that a percentage gives on a purchase cost: a markup (R) adds it to
+  ''' the cost, a margin (M) is that share of the price.</summary>
+  Public Function ArtiPrezzoSimulato(ByVal dCosto As Double, ByVal dPerc As Double, ByVal strFlricmar As String) As Double
+    If strFlricmar = "M" Then Return Math.Round(dCosto / (1 - dPerc / 100), 2)
+    Return Math.Round(dCosto * (1 + dPerc / 100), 2)
+  End Function
+
+  ''' <summary>The article's first barcode, or "".</summary>
+  Public Function ArtiBarcode(ByVal strCodart As String) As String
+    Return oCld.Valore("BARCODE", "bc_code", strDittaCorrente, "bc_codart", strCodart)
+  End Function
+
   ''' <summary>The article of a customer/supplier code (CODARFO), or "" when there is none.</summary>
   Public Function ArtiDaCodarfo(ByVal strCodarfo As String) As String
     Return oCld.Valore("CODARFO", "caf_codart", strDittaCorrente, "caf_codarfo", strCodarfo)
@@ -251,6 +269,10 @@ Public Class CLEMGARTI
     For Each r As DataRow In dsVal2.Tables("VALARTI").Select("", "", DataViewRowState.Added)
       nIndex += 1
       r("alv_index") = nIndex
+    Next
+    ' Here a variant's value is chosen in alv_valvari itself.
+    For Each r As DataRow In dsVal2.Tables("VALARTI").Select("alv_codvari <> ''", "", DataViewRowState.Added Or DataViewRowState.ModifiedCurrent)
+      r("xx_valore2") = r("alv_valvari")
     Next
     Return Salva(dsVal2.Tables("VALARTI"), "xx_valore2")
   End Function

@@ -458,6 +458,110 @@ Partial Public Class FRMMGARTI_F
 
 #End Region
 
+#Region "Liste, simulazione e stampa"
+
+    ''' <summary>Opens the lookup window on the shown article's rows of the zoom.</summary>
+    Public Overridable Sub ApriLista(ByVal strZoom As String)
+        Dim oPatb As New CLE__PATB
+        oPatb.strCodart = edAr_codart.Text
+        NTSZOOM.strIn = ""
+        NTSZOOM.ZoomStrIn(strZoom, DittaCorrente, oPatb)
+    End Sub
+
+    Public Overridable Sub cmdProgressivi_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdProgressivi.Click
+        Try
+            ApriLista("ZOOMARTPRO")
+        Catch ex As Exception
+            GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        End Try
+    End Sub
+
+    Public Overridable Sub cmdProgtot_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdProgtot.Click
+        Dim dTot() As Double
+        Try
+            dTot = oCleArti.ArtiProgressiviTotali(edAr_codart.Text)
+            oApp.MsgBoxInfo(oApp.Tr(Me, 128800000000001001, "Totali di tutti i magazzini") & vbCrLf & oApp.Tr(Me, 128800000000001002, "Esistenza") & ": " & dTot(0) & vbCrLf &
+                            oApp.Tr(Me, 128800000000001003, "Impegnato") & ": " & dTot(1) & vbCrLf & oApp.Tr(Me, 128800000000001004, "Ordinato") & ": " & dTot(2))
+        Catch ex As Exception
+            GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        End Try
+    End Sub
+
+    Public Overridable Sub cmdValuta_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdValuta.Click
+        Try
+            ApriLista("ZOOMLISTINI")
+        Catch ex As Exception
+            GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        End Try
+    End Sub
+
+    Public Overridable Sub tlbBarcode_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tlbBarcode.ItemClick
+        Try
+            ApriLista("ZOOMBARCODE")
+        Catch ex As Exception
+            GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        End Try
+    End Sub
+
+    Public Overridable Sub tlbKit_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tlbKit.ItemClick
+        Try
+            If NTSCStr(cbAr_tipokit.SelectedValue) <> "K" Then
+                oApp.MsgBoxErr(oApp.Tr(Me, 128800000000001005, "L'articolo non è un kit"))
+                Exit Sub
+            End If
+            ApriLista("ZOOMDISTBAS")
+        Catch ex As Exception
+            GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        End Try
+    End Sub
+
+    Public Overridable Sub tlbSimula_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tlbSimula.ItemClick
+        Dim strCosto As String
+        Try
+            strCosto = oApp.InputBox(oApp.Tr(Me, 128800000000001006, "Costo di acquisto"))
+            If Not IsNumeric(strCosto) Then
+                oApp.MsgBoxErr(oApp.Tr(Me, 128800000000001007, "Il costo deve essere un numero"))
+                Exit Sub
+            End If
+            oApp.MsgBoxInfo(oApp.Tr(Me, 128800000000001008, "Prezzo 1") & ": " & oCleArti.ArtiPrezzoSimulato(CDbl(strCosto), NTSCDbl(edAr_ricar1.Text), NTSCStr(cbAr_flricmar.SelectedValue)) & vbCrLf &
+                            oApp.Tr(Me, 128800000000001009, "Prezzo 2") & ": " & oCleArti.ArtiPrezzoSimulato(CDbl(strCosto), NTSCDbl(edAr_ricar2.Text), NTSCStr(cbAr_flricmar.SelectedValue)))
+        Catch ex As Exception
+            GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        End Try
+    End Sub
+
+    Public Overridable Sub tlbStampaEtichette_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tlbStampaEtichette.ItemClick
+        Try
+            Using doc As New System.Drawing.Printing.PrintDocument, frmAnteprima As New BitmapPrintPreviewDialog
+                doc.DocumentName = oApp.Tr(Me, 128800000000001010, "Etichetta") & " " & edAr_codart.Text
+                AddHandler doc.PrintPage, AddressOf StampaEtichetta
+                frmAnteprima.Document = doc
+                frmAnteprima.ShowDialog(Me)
+            End Using
+        Catch ex As Exception
+            GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        End Try
+    End Sub
+
+    ''' <summary>The label: code, description and barcode of the shown article.</summary>
+    Public Overridable Sub StampaEtichetta(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        Using fnt As New Font(FontFamily.GenericSansSerif, 14), fntCodice As New Font(FontFamily.GenericMonospace, 18, FontStyle.Bold)
+            e.Graphics.DrawString(edAr_codart.Text, fntCodice, Brushes.Black, e.MarginBounds.Left, e.MarginBounds.Top)
+            e.Graphics.DrawString(edAr_descr.Text, fnt, Brushes.Black, e.MarginBounds.Left, e.MarginBounds.Top + 50)
+            e.Graphics.DrawString(oCleArti.ArtiBarcode(edAr_codart.Text), fntCodice, Brushes.Black, e.MarginBounds.Left, e.MarginBounds.Top + 100)
+        End Using
+    End Sub
+
+    Public Overridable Sub tlbVisualizzaMovimenti_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tlbVisualizzaMovimenti.ItemClick
+        Try
+            ApriLista("ZOOMMOVMAG")
+        Catch ex As Exception
+            GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+        End Try
+    End Sub
+
+#End Region
+
     ''' <summary>
     ''' Clean up any resources being used.
     ''' </summary>

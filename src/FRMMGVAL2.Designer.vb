@@ -272,6 +272,8 @@ Inherits FRM__CHIL
         Me.alv_valvari.FieldName = "alv_valvari"
         Me.alv_valvari.FilterMode = DevExpress.XtraGrid.ColumnFilterMode.DisplayText
         Me.alv_valvari.Name = "alv_valvari"
+        Me.alv_valvari.Visible = True
+        Me.alv_valvari.VisibleIndex = 2
         Me.alv_valvari.NTSRepositoryComboBox = Nothing
         Me.alv_valvari.NTSRepositoryItemCheck = Nothing
         Me.alv_valvari.NTSRepositoryItemText = Nothing

@@ -39,13 +39,21 @@ Public Module Aiuto
   Public Function Rispondi(ByVal azione As Action, ByVal ParamArray risposte() As Action(Of Form)) As List(Of String)
     Dim oViste As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
     Dim testi As New List(Of String)
+    Dim oErrore As Exception = Nothing
     Dim t As New Timer With {.Interval = 50}
     AddHandler t.Tick, Sub()
                          Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso Not oViste.Contains(x))
                          If f Is Nothing Then Return
                          oViste.Add(f)
                          testi.Add(Testo(f))
-                         If testi.Count <= risposte.Length Then risposte(testi.Count - 1)(f) Else f.Close()
+                         t.Stop()
+                         Try
+                           If testi.Count <= risposte.Length Then risposte(testi.Count - 1)(f) Else f.Close()
+                         Catch ex As Exception
+                           oErrore = ex
+                           f.Close()
+                         End Try
+                         t.Start()
                        End Sub
     t.Start()
     Try
@@ -54,6 +62,7 @@ Public Module Aiuto
     Finally
       t.Dispose()
     End Try
+    If oErrore IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(oErrore).Throw()
     Return testi
   End Function
 

@@ -10,7 +10,7 @@ Public Class FRMMGVALATest
     Dim f As FRMMGVALA = Apri(NuovoMenu(), "FRMMGVALA", "A001")
     Assert.Equal("A001", f.edCodart.Text)
     Assert.Equal("SEDIA IN FAGGIO", f.lbXx_codart.Text)
-    Assert.Equal(7, f.grAtt.Rows.Count)
+    Assert.Equal(8, f.grAtt.Rows.Count)
     Assert.Equal("Faggio", f.grAtt.Rows(Riga(f, "Materiale")).Cells("xx_valore").Value)
     Assert.Contains(f.dttTipoCombo.Rows.Cast(Of DataRow), Function(r) r("cod") = "OP" AndAlso r("val") = "Opaco")
     Assert.False(f.tlbNuovo.Enabled)
@@ -73,15 +73,15 @@ Public Class FRMMGVALATest
     Dim rDef As DataRow = f.oCleArti.oCld.dsDati.Tables("ATTRTIPA").Rows(0)
     Dim rNuova As DataRow = rDef.Table.NewRow
     rNuova.ItemArray = rDef.ItemArray
-    rNuova("alv_ncampo") = 8
+    rNuova("alv_ncampo") = 9
     rNuova("alv_descamp") = "Garanzia"
     rDef.Table.Rows.Add(rNuova)
     f.Activate()
     f.grAtt.Focus()
     SendKeys.SendWait("^a")
     Application.DoEvents()
-    Assert.Equal(8, f.grAtt.Rows.Count)
-    Assert.Equal("Garanzia", f.grAtt.Rows(7).Cells("alv_descamp").Value)
+    Assert.Equal(9, f.grAtt.Rows.Count)
+    Assert.Equal("Garanzia", f.grAtt.Rows(8).Cells("alv_descamp").Value)
     f.Close()
   End Sub
 

@@ -1,0 +1,78 @@
+''' <summary>The values of a multi-value attribute, opened by FRMMGVALA's cmdValori.</summary>
+Public Class FRMMGVAL2Test
+
+  ''' <summary>Opens the attributes of A001 and, from the attribute's row, its values window.</summary>
+  Private Sub ConValori(ByVal oMenu As CLE__MENU, ByVal strDescamp As String, ByVal azione As Action(Of FRMMGVAL2))
+    Dim f As FRMMGVALA = Apri(oMenu, "FRMMGVALA", "A001")
+    f.grAtt.CurrentCell = f.grAtt.Rows.Cast(Of DataGridViewRow).First(Function(r) NTSCStr(r.Cells("alv_descamp").Value) = strDescamp).Cells("alv_descamp")
+    Assert.Equal({"Valori"}, Rispondi(Sub() f.cmdValori.PerformClick(), Sub(x) azione(CType(x, FRMMGVAL2))))
+    f.Close()
+  End Sub
+
+  Private Function Valori(ByVal frm As FRMMGVAL2) As String()
+    Return frm.grMulti.Rows.Cast(Of DataGridViewRow).Select(Function(r) NTSCStr(r.Cells("xx_valore2").Value)).ToArray
+  End Function
+
+  <Fact>
+  Public Sub M1_ApreIValoriDellAttributo()
+    ConValori(NuovoMenu(), "Certificazioni", Sub(frm)
+                                                Assert.Equal({"CE", "ISO 9001"}, Valori(frm))
+                                                frm.Close()
+                                              End Sub)
+  End Sub
+
+  <Fact>
+  Public Sub M2_NuovoSalvaCancellaRipristina()
+    Dim oMenu As CLE__MENU = NuovoMenu()
+    ConValori(oMenu, "Certificazioni", Sub(frm)
+                                          frm.tlbNuovo.PerformClick()
+                                          Digita(frm.grMulti, 2, frm.xx_valore2, "FSC")
+                                          frm.tlbSalva.PerformClick()
+                                          Digita(frm.grMulti, 0, frm.xx_valore2, "CE-X")
+                                          Rispondi(Sub() frm.tlbRipristina.PerformClick(), Risposta(DialogResult.Yes))
+                                          Assert.Equal({"CE", "ISO 9001", "FSC"}, Valori(frm))
+                                          frm.grMulti.CurrentCell = frm.grMulti.Rows(1).Cells("xx_valore2")
+                                          Rispondi(Sub() frm.tlbCancella.PerformClick(), Risposta(DialogResult.Yes))
+                                          Assert.Equal({"CE", "FSC"}, Rileggi(oMenu).Righe("VALARTI", "PROVA", "alv_codart", "A001", "alv_ncampo", 7).
+                                                       Where(Function(r) r("alv_index") > 0).Select(Function(r) NTSCStr(r("alv_valtext"))))
+                                          frm.Close()
+                                        End Sub)
+    ConValori(oMenu, "Certificazioni", Sub(frm)
+                                          Assert.Equal({"CE", "FSC"}, Valori(frm))
+                                          frm.Close()
+                                        End Sub)
+  End Sub
+
+  <Fact>
+  Public Sub M3_ZoomArticoloEValoreVariante()
+    Dim oMenu As CLE__MENU = NuovoMenu()
+    ConValori(oMenu, "Colori disponibili", Sub(frm)
+                                              frm.grMulti.CurrentCell = frm.grMulti.Rows(0).Cells("alv_codartl")
+                                              Assert.Equal({"ZOOMARTICO"}, Rispondi(Sub() frm.tlbZoom.PerformClick(), Scegli("A002")))
+                                              frm.grMulti.CurrentCell = frm.grMulti.Rows(0).Cells("alv_valvari")
+                                              Assert.Equal({"ZOOMVALVARI"}, Rispondi(Sub() frm.tlbZoom.PerformClick(), Scegli("BLU")))
+                                              frm.tlbSalva.PerformClick()
+                                              frm.Close()
+                                            End Sub)
+    Dim r As DataRow = Rileggi(oMenu).Righe("VALARTI", "PROVA", "alv_codart", "A001", "alv_ncampo", 8, "alv_index", 1)(0)
+    Assert.Equal({"A002", "BLU", "Blu"}, {r("alv_codartl"), r("alv_valvari"), r("alv_desvvar")})
+  End Sub
+
+  <Fact>
+  Public Sub M4_GuidaEdEsci()
+    Dim oMenu As CLE__MENU = NuovoMenu()
+    ConValori(oMenu, "Certificazioni", Sub(frm)
+                                          Dim bGuida As Boolean
+                                          AddHandler frm.HelpRequested, Sub() bGuida = True
+                                          frm.grMulti.Focus()
+                                          frm.tlbGuida.PerformClick()
+                                          Attendi(Function() bGuida)
+                                          Assert.True(bGuida)
+                                          Digita(frm.grMulti, 0, frm.xx_valore2, "CE-2")
+                                          frm.tlbEsci.PerformClick()
+                                          Assert.False(frm.Visible)
+                                        End Sub)
+    Assert.Equal("CE-2", Rileggi(oMenu).Valore("VALARTI", "alv_valtext", "PROVA", "alv_codart", "A001", "alv_ncampo", 7, "alv_index", 1))
+  End Sub
+
+End Class
