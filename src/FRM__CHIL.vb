@@ -86,8 +86,10 @@ Public Class FRM__CHIL
     If TypeOf c Is NTSGrid Then
       CType(c, NTSGrid).EndEdit()
       If TypeOf CType(c, NTSGrid).DataSource Is BindingSource Then CType(CType(c, NTSGrid).DataSource, BindingSource).EndEdit()
-    Else
-      Validate()
+    ElseIf ControlloAttivo() IsNot Nothing Then
+      For Each b As Binding In ControlloAttivo().DataBindings
+        b.WriteValue()
+      Next
     End If
   End Sub
 

@@ -95,6 +95,12 @@ Public Module Aiuto
            End Sub
   End Function
 
+  ''' <summary>Types the text in the field, as a user does after moving into it.</summary>
+  Public Sub Compila(ByVal c As Control, ByVal strTesto As String)
+    c.Focus()
+    c.Text = strTesto
+  End Sub
+
   ''' <summary>Puts the grid on the cell of the column in row nRiga and types the value in it.</summary>
   Public Sub Digita(ByVal gr As NTSGrid, ByVal nRiga As Integer, ByVal col As NTSGridColumn, ByVal strValore As String)
     gr.Focus()
