@@ -140,33 +140,37 @@ Public Class FRM__CHIL
     KeyPreview = True
   End Sub
 
-  ''' <summary>The form's keys: the toolbar shortcuts, F1 for help and Return to move to the next
-  ''' field; True when the key was used.</summary>
-  Private Function GestisciTasto(ByVal keyData As Keys) As Boolean
+  ''' <summary>What a key of the form does: a toolbar shortcut, F1 for help, Return to move to the
+  ''' next field; Nothing for a key that the form leaves to its controls.</summary>
+  Private Function AzioneTasto(ByVal keyData As Keys) As Action
     For Each dc As DevExpress.XtraBars.BarDockControl In Controls.OfType(Of DevExpress.XtraBars.BarDockControl)()
-      If dc.Manager IsNot Nothing AndAlso dc.Manager.ProcessShortcut(keyData) Then Return True
+      Dim it As DevExpress.XtraBars.BarItem = If(dc.Manager Is Nothing, Nothing, dc.Manager.ItemOfShortcut(keyData))
+      If it IsNot Nothing Then Return AddressOf it.PerformClick
     Next
-    If keyData = Keys.F1 Then
-      OnHelpRequested(New HelpEventArgs(MousePosition))
-      Return True
-    End If
+    If keyData = Keys.F1 Then Return Sub() OnHelpRequested(New HelpEventArgs(MousePosition))
     Dim c As Control = ControlloAttivo()
     If keyData = Keys.Return AndAlso NTSInvioComeTab AndAlso c IsNot Nothing AndAlso Not (TypeOf c Is IButtonControl _
        OrElse TypeOf c Is DataGridView OrElse TypeOf c Is IDataGridViewEditingControl) Then
-      SelectNextControl(c, True, True, True, True)
-      Return True
+      Return Sub() SelectNextControl(c, True, True, True, True)
     End If
-    Return False
+    Return Nothing
   End Function
 
   Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
-    Return GestisciTasto(keyData) OrElse MyBase.ProcessCmdKey(msg, keyData)
+    Dim oAzione As Action = AzioneTasto(keyData)
+    If oAzione Is Nothing Then Return MyBase.ProcessCmdKey(msg, keyData)
+    oAzione()
+    Return True
   End Function
 
-  ''' <summary>Keys that reach the window without ProcessCmdKey (sent by SendKeys) come here.</summary>
+  ''' <summary>Keys that reach the window without ProcessCmdKey (sent by SendKeys) come here; their
+  ''' command runs once the control that got the key has finished with it.</summary>
   Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
     MyBase.OnKeyDown(e)
-    If Not e.Handled AndAlso GestisciTasto(e.KeyData) Then e.SuppressKeyPress = True
+    Dim oAzione As Action = If(e.Handled, Nothing, AzioneTasto(e.KeyData))
+    If oAzione Is Nothing Then Return
+    e.SuppressKeyPress = True
+    BeginInvoke(oAzione)
   End Sub
 
   ''' <summary>F1: the window's topic in the program's help file.</summary>

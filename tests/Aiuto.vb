@@ -95,6 +95,12 @@ Public Module Aiuto
            End Sub
   End Function
 
+  ''' <summary>Presses the keys, as SendKeys does, and lets the window act on them.</summary>
+  Public Sub Premi(ByVal strTasti As String)
+    SendKeys.SendWait(strTasti)
+    Application.DoEvents()
+  End Sub
+
   ''' <summary>Types the text in the field, as a user does after moving into it.</summary>
   Public Sub Compila(ByVal c As Control, ByVal strTesto As String)
     c.Focus()

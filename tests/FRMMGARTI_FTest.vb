@@ -117,10 +117,10 @@ Public Class FRMMGARTI_FTest
   Public Sub A8_F5SulCodiceApreLaRicerca()
     Dim f As FRMMGARTI_F = Apri(NuovoMenu())
     f.edAr_codart.Focus()
-    Assert.Equal({"ZOOMARTICO"}, Rispondi(Sub() SendKeys.SendWait("{F5}"), Scegli("A002")))
+    Assert.Equal({"ZOOMARTICO"}, Rispondi(Sub() Premi("{F5}"), Scegli("A002")))
     Assert.Equal("A002", f.edAr_codart.Text)
     f.edAr_descr.Focus()
-    Assert.Empty(Rispondi(Sub() SendKeys.SendWait("{F5}")))
+    Assert.Empty(Rispondi(Sub() Premi("{F5}")))
     f.Close()
   End Sub
 
@@ -169,12 +169,12 @@ Public Class FRMMGARTI_FTest
   Public Sub A11_InvioPassaAlCampoSeguenteTranneNelleNote()
     Dim f As FRMMGARTI_F = Apri(NuovoMenu())
     f.edAr_descr.Focus()
-    SendKeys.SendWait("{ENTER}")
+    Premi("{ENTER}")
     Assert.True(f.edAr_desint.Focused)
     f.tsArti.SelectedTab = f.NtsTabPage7
     f.edAr_note.Focus()
     Compila(f.edAr_note, "")
-    SendKeys.SendWait("a{ENTER}b")
+    Premi("a{ENTER}b")
     Assert.Equal("a" & vbCrLf & "b", f.edAr_note.Text.Replace(vbLf, vbCrLf).Replace(vbCr & vbCr, vbCr))
     f.edAr_descr.Focus()
     Assert.True(f.NTSInvioComeTab)

@@ -1,6 +1,7 @@
 ' Stand-in for the DevExpress WinForms controls (DevExpress.XtraBars): the bars are ToolStrips,
 ' with only the members that SytaVan calls.
 Imports System.ComponentModel
+Imports System.Linq
 
 Namespace XtraBars
 
@@ -225,15 +226,9 @@ Namespace XtraBars
       Return b.ToolStrip
     End Function
 
-    ''' <summary>Runs the enabled item whose shortcut is keyData; True when there is one.</summary>
-    Public Function ProcessShortcut(ByVal keyData As Keys) As Boolean
-      For Each it As BarItem In Items
-        If it.ItemShortcut IsNot Nothing AndAlso it.ItemShortcut.Key = keyData AndAlso it.Enabled AndAlso it.Visible Then
-          it.PerformClick()
-          Return True
-        End If
-      Next
-      Return False
+    ''' <summary>The enabled, visible item whose shortcut is keyData, or Nothing.</summary>
+    Public Function ItemOfShortcut(ByVal keyData As Keys) As BarItem
+      Return Items.FirstOrDefault(Function(it) it.ItemShortcut IsNot Nothing AndAlso it.ItemShortcut.Key = keyData AndAlso it.Enabled AndAlso it.Visible)
     End Function
   End Class
 
