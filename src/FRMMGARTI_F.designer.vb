@@ -220,7 +220,7 @@ Partial Public Class FRMMGARTI_F
     'FRMMGARTI_F
     '
     Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-    Me.ClientSize = New System.Drawing.Size(800, 420)
+    Me.ClientSize = New System.Drawing.Size(900, 420)
     Me.Name = "FRMMGARTI_F"
     Me.Text = "ANAGRAFICA ARTICOLI"
     Me.NTSLastControlFocussed = Me.edAr_codart

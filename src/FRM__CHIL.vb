@@ -106,7 +106,9 @@ Public Class FRM__CHIL
         strCampo = CType(c, NTSComboBox).NTSDbField
         strProp = "SelectedValue"
       End If
-      If strCampo <> "" Then c.DataBindings.Add(strProp, dc, strCampo.Substring(strCampo.IndexOf(".") + 1), True, DataSourceUpdateMode.OnValidation, "")
+      If strCampo = "" Then Continue For
+      c.DataBindings.Add(strProp, dc, strCampo.Substring(strCampo.IndexOf(".") + 1), True, DataSourceUpdateMode.OnValidation, "",
+                         If(TypeOf c Is NTSTextBoxNum, CType(c, NTSTextBoxNum).NTSFormat, ""))
     Next
   End Sub
 

@@ -218,7 +218,7 @@ Namespace XtraBars
     End Sub
 
     Private Function CreaToolStrip(ByVal b As Bar) As ToolStrip
-      b.ToolStrip = New ToolStrip With {.Name = b.BarName, .Text = b.Text, .GripStyle = ToolStripGripStyle.Hidden}
+      b.ToolStrip = New ToolStrip With {.Name = b.BarName, .Text = b.Text, .GripStyle = ToolStripGripStyle.Hidden, .Font = Form.Font}
       For Each lp As LinkPersistInfo In b.LinksPersistInfo
         If lp.BeginGroup Then b.ToolStrip.Items.Add(New ToolStripSeparator)
         b.ToolStrip.Items.Add(lp.Item.CreaLink(False))
