@@ -55,7 +55,7 @@ Public Class CLEMGARTI
 
   Public ReadOnly Property ArtiRecordIsChanged As Boolean
     Get
-      Return dsArti.HasChanges
+      Return dsArti IsNot Nothing AndAlso dsArti.HasChanges
     End Get
   End Property
 
@@ -193,7 +193,7 @@ Public Class CLEMGARTI
 
   Public ReadOnly Property ValaRecordIsChanged As Boolean
     Get
-      Return dsVala.HasChanges
+      Return dsVala IsNot Nothing AndAlso dsVala.HasChanges
     End Get
   End Property
 
@@ -258,7 +258,7 @@ Public Class CLEMGARTI
 
   Public ReadOnly Property Val2RecordIsChanged As Boolean
     Get
-      Return dsVal2.HasChanges
+      Return dsVal2 IsNot Nothing AndAlso dsVal2.HasChanges
     End Get
   End Property
 

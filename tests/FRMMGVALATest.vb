@@ -19,6 +19,15 @@ Public Class FRMMGVALATest
   End Sub
 
   <Fact>
+  Public Sub V1_ArticoloInesistenteMessaggioEChiusura()
+    Dim f As FRMMGVALA = Nothing
+    Dim testi As List(Of String) = Rispondi(Sub() f = Apri(NuovoMenu(), "FRMMGVALA", "XXX"), Sub(x) Return)
+    Assert.Equal(2, testi.Count)
+    Assert.Contains("XXX", testi(1))
+    Assert.False(f.Visible)
+  End Sub
+
+  <Fact>
   Public Sub V2_UnValoreSalvatoStaNellaSuaColonnaEtorna()
     Dim oMenu As CLE__MENU = NuovoMenu()
     Dim f As FRMMGVALA = Apri(oMenu, "FRMMGVALA", "A001")
