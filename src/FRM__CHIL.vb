@@ -17,6 +17,21 @@ Public Class FRM__CHIL
   ''' <summary>Return moves to the next field while this is True.</summary>
   Public NTSInvioComeTab As Boolean = True
 
+  ''' <summary>Mono's SendKeys has no X keysym for the function keys and sends F1 as the letter P:
+  ''' its table gets XK_F1 to XK_F12, so that tlbGuida's F1 reaches the window.</summary>
+  Shared Sub New()
+    Dim t As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.X11Keyboard")
+    Dim nKeysym() As Integer = If(t Is Nothing, Nothing, CType(t.GetField("nonchar_vkey_key", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), Integer()))
+    If nKeysym Is Nothing Then Return
+    For k As Integer = 0 To 11
+      If nKeysym(Keys.F1 + k) = 0 Then nKeysym(Keys.F1 + k) = &HFFBE + k
+    Next
+  End Sub
+
+  Public Sub New()
+    KeyPreview = True
+  End Sub
+
   Private Shared Iterator Function Controlli(ByVal oParent As Control) As IEnumerable(Of Control)
     For Each c As Control In oParent.Controls
       Yield c
@@ -126,21 +141,6 @@ Public Class FRM__CHIL
   Public Function NTSNewFormModal(ByVal strName As String) As Object
     Return Activator.CreateInstance(GetType(FRM__CHIL).Assembly.GetType(GetType(FRM__CHIL).Namespace & "." & strName))
   End Function
-
-  ''' <summary>Mono's SendKeys has no X keysym for the function keys and sends F1 as the letter P:
-  ''' its table gets XK_F1 to XK_F12, so that tlbGuida's F1 reaches the window.</summary>
-  Shared Sub New()
-    Dim t As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.X11Keyboard")
-    Dim nKeysym() As Integer = If(t Is Nothing, Nothing, CType(t.GetField("nonchar_vkey_key", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), Integer()))
-    If nKeysym Is Nothing Then Return
-    For k As Integer = 0 To 11
-      If nKeysym(Keys.F1 + k) = 0 Then nKeysym(Keys.F1 + k) = &HFFBE + k
-    Next
-  End Sub
-
-  Public Sub New()
-    KeyPreview = True
-  End Sub
 
   ''' <summary>What a key of the form does: a toolbar shortcut, F1 for help, Return to move to the
   ''' next field; Nothing for a key that the form leaves to its controls.</summary>
