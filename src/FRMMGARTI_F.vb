@@ -232,7 +232,8 @@ Partial Public Class FRMMGARTI_F
     ''' <summary>Shows the article with the code, after saving the shown one.</summary>
     Public Overridable Sub VaiArticolo(ByVal strCodart As String)
         If Not Salva() Then Exit Sub
-        If dcArti.Find("ar_codart", strCodart) >= 0 Then dcArti.Position = dcArti.Find("ar_codart", strCodart)
+        Dim nPos As Integer = dcArti.Find("ar_codart", strCodart)
+        If nPos >= 0 Then dcArti.Position = nPos
     End Sub
 
 #End Region

@@ -101,11 +101,13 @@ Public Class FRM__CHIL
     If TypeOf c Is NTSGrid Then
       CType(c, NTSGrid).EndEdit()
       If TypeOf CType(c, NTSGrid).DataSource Is BindingSource Then CType(CType(c, NTSGrid).DataSource, BindingSource).EndEdit()
-    ElseIf ControlloAttivo() IsNot Nothing Then
-      For Each b As Binding In ControlloAttivo().DataBindings
-        b.WriteValue()
-      Next
+      Return
     End If
+    c = ControlloAttivo()
+    If c Is Nothing Then Return
+    For Each b As Binding In c.DataBindings
+      b.WriteValue()
+    Next
   End Sub
 
   ''' <summary>Binds each control that has an NTSDbField ("TABLE.column") to that column of dc.</summary>

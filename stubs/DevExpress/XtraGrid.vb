@@ -439,8 +439,7 @@ Namespace XtraGrid
       End Property
 
       Public Function GetFocusedDataRow() As DataRow
-        If GridControl Is Nothing OrElse GridControl.CurrentRow Is Nothing Then Return Nothing
-        Dim drv As DataRowView = TryCast(GridControl.CurrentRow.DataBoundItem, DataRowView)
+        Dim drv As DataRowView = RigaCorrente()
         Return If(drv Is Nothing, Nothing, drv.Row)
       End Function
 
