@@ -15,7 +15,7 @@ Public Class CLD__DATI
   ''' <summary>The company's rows of the table whose columns hold the given values (column, value, ...).</summary>
   Public Function Righe(ByVal strTable As String, ByVal strDitta As String, ByVal ParamArray oFiltri() As Object) As DataRow()
     Return dsDati.Tables(strTable).Rows.Cast(Of DataRow)().Where(
-      Function(r) NTSCStr(r("codditt")) = strDitta AndAlso Enumerable.Range(0, oFiltri.Length \ 2).All(
+      Function(r) r.RowState <> DataRowState.Deleted AndAlso NTSCStr(r("codditt")) = strDitta AndAlso Enumerable.Range(0, oFiltri.Length \ 2).All(
         Function(i) NTSCStr(r(CStr(oFiltri(i * 2)))) = NTSCStr(oFiltri(i * 2 + 1)))).ToArray
   End Function
 
@@ -36,8 +36,8 @@ Public Class CLD__DATI
   End Function
 
   ''' <summary>
-  ''' Carries a changed row of a copy into the table: a deleted one is removed, another one replaces
-  ''' the row with its key columns or is added. Columns that the table lacks are left out.
+  ''' Carries a changed row of a copy into the table: a deleted one is removed, another one is written
+  ''' over the row with its key columns, in its place, or is added. Columns that the table lacks are left out.
   ''' </summary>
   Public Sub Aggiorna(ByVal strTable As String, ByVal rx As DataRow, ByVal ParamArray strChiavi() As String)
     Dim v As DataRowVersion = If(rx.RowState = DataRowState.Deleted Or rx.RowState = DataRowState.Modified, DataRowVersion.Original, DataRowVersion.Current)
@@ -46,15 +46,18 @@ Public Class CLD__DATI
     For Each c As String In strChiavi.Where(Function(x) x <> "codditt")
       oFiltri.AddRange({c, rx(c, v)})
     Next
-    For Each r As DataRow In Righe(strTable, NTSCStr(rx("codditt", v)), oFiltri.ToArray)
-      r.Delete()
-    Next
-    If rx.RowState = DataRowState.Deleted Then Return
-    Dim rn As DataRow = dt.NewRow
+    Dim rTrovate() As DataRow = Righe(strTable, NTSCStr(rx("codditt", v)), oFiltri.ToArray)
+    If rx.RowState = DataRowState.Deleted Then
+      For Each r As DataRow In rTrovate
+        r.Delete()
+      Next
+      Return
+    End If
+    Dim rn As DataRow = If(rTrovate.Length > 0, rTrovate(0), dt.NewRow)
     For Each c As DataColumn In dt.Columns
       If rx.Table.Columns.Contains(c.ColumnName) Then rn(c) = rx(c.ColumnName)
     Next
-    dt.Rows.Add(rn)
+    If rTrovate.Length = 0 Then dt.Rows.Add(rn)
   End Sub
 
   Public Sub Scrivi()

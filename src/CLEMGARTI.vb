@@ -156,7 +156,8 @@ Public Class CLEMGARTI
 
 #Region "Attributi (FRMMGVALA)"
 
-  ''' <summary>The attribute rows of strValaCodart, with the rows that its type defines and it lacks.</summary>
+  ''' <summary>The stored attribute rows of strValaCodart, in alv_ncampo order. The window shows the
+  ''' first row, so an article with none stored gets the rows of its type; with none, it is refused.</summary>
   Public Function ValaApri(ByVal strDitta As String, ByRef ds As DataSet) As Boolean
     strDittaCorrente = strDitta
     Dim rArt() As DataRow = oCld.Righe("ARTICO", strDitta, "ar_codart", strValaCodart)
@@ -165,14 +166,21 @@ Public Class CLEMGARTI
       Return False
     End If
     strValaDesart = NTSCStr(rArt(0)("ar_descr"))
+    Dim dt As DataTable = oCld.Copia("VALARTI", strDitta, "alv_codart", strValaCodart, "alv_index", 0)
+    dt.DefaultView.Sort = "alv_ncampo"
     dsVala = New DataSet
-    dsVala.Tables.Add(NuovaTabella(oCld.Copia("VALARTI", strDitta, "alv_codart", strValaCodart, "alv_index", 0)))
-    AggiornaElencoAttributi(dsVala)
+    dsVala.Tables.Add(NuovaTabella(dt.DefaultView.ToTable))
+    If dsVala.Tables("VALARTI").Rows.Count = 0 Then AggiornaElencoAttributi(dsVala)
+    If dsVala.Tables("VALARTI").Rows.Count = 0 Then
+      Errore("Il tipo dell'articolo " & strValaCodart & " non ha attributi")
+      Return False
+    End If
     ds = dsVala
     Return True
   End Function
 
-  ''' <summary>Adds the attribute rows that the article's type defines and the article lacks.</summary>
+  ''' <summary>Adds the attribute rows that the article's type defines and the article lacks, each in
+  ''' its alv_ncampo place.</summary>
   Public Function AggiornaElencoAttributi(ByVal ds As DataSet) As Boolean
     Dim dt As DataTable = ds.Tables("VALARTI")
     Dim strTipo As String = oCld.Valore("ARTICO", "ar_codtipa", strDittaCorrente, "ar_codart", strValaCodart)
@@ -186,7 +194,7 @@ Public Class CLEMGARTI
       r("alv_index") = 0
       r("alv_codling") = 0
       Descrivi(r, "xx_valore")
-      dt.Rows.Add(r)
+      dt.Rows.InsertAt(r, dt.Rows.Cast(Of DataRow).Count(Function(x) NTSCInt(x("alv_ncampo")) < NTSCInt(r("alv_ncampo"))))
     Next
     Return True
   End Function
@@ -238,7 +246,7 @@ Public Class CLEMGARTI
     Next
     dt.AcceptChanges()
     ' A new value row takes the attribute's definition from its row in FRMMGVALA.
-    For Each r As DataRow In oCld.Righe("VALARTI", strDitta, "alv_codart", strValaCodart, "alv_ncampo", strVal2Campo, "alv_index", 0)
+    For Each r As DataRow In dsVala.Tables("VALARTI").Select("alv_ncampo = " & NTSCInt(strVal2Campo))
       For Each c As DataColumn In dt.Columns
         If r.Table.Columns.Contains(c.ColumnName) Then c.DefaultValue = r(c.ColumnName)
       Next

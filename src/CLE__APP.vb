@@ -42,8 +42,8 @@ Public Class CLE__APP
     Return MessageBox.Show(strText, InfoError, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes
   End Function
 
-  Public Function InputBox(ByVal strText As String, Optional ByVal strDefault As String = "") As String
-    Return Interaction.InputBox(strText, InfoError, strDefault)
+  Public Function InputBox(ByVal strText As String) As String
+    Return Interaction.InputBox(strText, InfoError)
   End Function
 
 End Class

@@ -18,12 +18,11 @@ Public Class CLE__EVNT
   Inherits EventArgs
 
   Public Const ERRORE As String = "ERROR"
-  Public Const INFO As String = "INFO"
 
   Public strEvent As String
   Public strMessage As String
 
-  Public Sub New(Optional ByVal strEventType As String = INFO, Optional ByVal strText As String = "")
+  Public Sub New(ByVal strEventType As String, ByVal strText As String)
     strEvent = strEventType
     strMessage = strText
   End Sub

@@ -223,7 +223,6 @@ Partial Public Class FRMMGARTI_F
     Me.ClientSize = New System.Drawing.Size(900, 420)
     Me.Name = "FRMMGARTI_F"
     Me.Text = "ANAGRAFICA ARTICOLI"
-    Me.NTSLastControlFocussed = Me.edAr_codart
     Me.ResumeLayout(False)
   End Sub
   Public WithEvents lbAr_forn2 As SytaVan.NTSLabel

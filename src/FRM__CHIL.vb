@@ -32,6 +32,14 @@ Public Class FRM__CHIL
     KeyPreview = True
   End Sub
 
+  ''' <summary>Each editor and grid that gets the focus becomes the last one that had it.</summary>
+  Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+    For Each c As Control In Controlli(Me).Where(Function(x) TypeOf x Is NTSTextBox OrElse TypeOf x Is NTSGrid)
+      AddHandler c.Enter, Sub() NTSLastControlFocussed = c
+    Next
+    MyBase.OnLoad(e)
+  End Sub
+
   Private Shared Iterator Function Controlli(ByVal oParent As Control) As IEnumerable(Of Control)
     For Each c As Control In oParent.Controls
       Yield c
@@ -55,7 +63,7 @@ Public Class FRM__CHIL
 
   ''' <summary>Shows the messages that the entity raises.</summary>
   Public Sub GestisciEventiEntity(ByVal sender As Object, ByVal e As CLE__EVNT)
-    If e.strEvent = CLE__EVNT.ERRORE Then oApp.MsgBoxErr(e.strMessage) Else oApp.MsgBoxInfo(e.strMessage)
+    If e.strEvent = CLE__EVNT.ERRORE Then oApp.MsgBoxErr(e.strMessage)
   End Sub
 
   ''' <summary>Shows the rules set on the controls: a required field gets the required colour.</summary>
@@ -180,7 +188,7 @@ Public Class FRM__CHIL
   ''' <summary>F1: the window's topic in the program's help file.</summary>
   Protected Overrides Sub OnHelpRequested(ByVal hevent As HelpEventArgs)
     MyBase.OnHelpRequested(hevent)
-    Help.ShowHelp(Me, oApp.HelpFile, HelpNavigator.Topic, Name & ".htm")
+    Help.ShowHelp(Me, oApp.HelpFile, Name & ".htm")
     hevent.Handled = True
   End Sub
 

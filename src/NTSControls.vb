@@ -74,8 +74,8 @@ Public Class NTSOpenFileDialog
 End Class
 
 ''' <summary>
-''' A text editor: NTSSetParam sets its caption and length, NTSSetRichiesto makes it required,
-''' NTSDbField names the column it is bound to and Zoom opens the zoom of its field.
+''' A text editor: NTSSetParam sets its caption and length, NTSSetRichiesto makes it required and
+''' NTSDbField names the column it is bound to.
 ''' </summary>
 Public Class NTSTextBox
   Inherits ButtonEdit
@@ -85,7 +85,6 @@ Public Class NTSTextBox
   Public NTSOldValue As String = ""
   Public NTSCaption As String = ""
   Public NTSRichiesto As Boolean
-  Public NTSZoomName As String = ""
 
   Public Sub NTSSetParam(ByVal oMenu As CLE__MENU, ByVal strCaption As String, Optional ByVal nLen As Integer = 0, Optional ByVal bEmpty As Boolean = True)
     NTSCaption = strCaption
@@ -97,12 +96,9 @@ Public Class NTSTextBox
     NTSRichiesto = True
   End Sub
 
+  ''' <summary>The zoom of the field: the editors of these windows name no zoom of their own, so it
+  ''' opens nothing.</summary>
   Public Overridable Sub Zoom()
-    If NTSZoomName = "" Then Return
-    Dim oPatb As New CLE__PATB With {.strFastZoom = Text}
-    NTSZOOM.strIn = Text
-    NTSZOOM.ZoomStrIn(NTSZoomName, CType(FindForm(), FRM__CHIL).DittaCorrente, oPatb)
-    Text = NTSZOOM.strIn
   End Sub
 End Class
 
@@ -110,25 +106,20 @@ Public Class NTSTextBoxStr
   Inherits NTSTextBox
 End Class
 
-''' <summary>A number editor: it refuses a text that is not a number or is out of its range.</summary>
+''' <summary>A number editor: it refuses a text that is not a number.</summary>
 Public Class NTSTextBoxNum
   Inherits NTSTextBox
 
   Public NTSFormat As String = ""
-  Private dMin As Double = Double.MinValue
-  Private dMax As Double = Double.MaxValue
 
-  Public Overloads Sub NTSSetParam(ByVal oMenu As CLE__MENU, ByVal strCaption As String, ByVal strFormat As String, ByVal nLen As Integer,
-                                   Optional ByVal dMinimo As Double = Double.MinValue, Optional ByVal dMassimo As Double = Double.MaxValue)
+  Public Overloads Sub NTSSetParam(ByVal oMenu As CLE__MENU, ByVal strCaption As String, ByVal strFormat As String, ByVal nLen As Integer)
     NTSSetParam(oMenu, strCaption, nLen + 4)
     NTSFormat = strFormat
-    dMin = dMinimo
-    dMax = dMassimo
   End Sub
 
   Protected Overrides Sub OnValidating(ByVal e As System.ComponentModel.CancelEventArgs)
     MyBase.OnValidating(e)
-    If Text.Trim <> "" AndAlso (Not IsNumeric(Text) OrElse CDbl(Text) < dMin OrElse CDbl(Text) > dMax) Then e.Cancel = True
+    If Text.Trim <> "" AndAlso Not IsNumeric(Text) Then e.Cancel = True
   End Sub
 End Class
 

@@ -62,7 +62,6 @@ Public Class NTSGridView
   Public NTSAllowDelete As Boolean = True
   Public NTSAllowUpdate As Boolean = True
   Public NTSMenuContext As ContextMenuStrip
-  Public NTSCaption As String = ""
   Public ReadOnly liListCmb As New ListBox With {.Visible = False, .DisplayMember = "val", .ValueMember = "cod"}
   Private oMenu As CLE__MENU
   Public Event NTSBeforeRowUpdate As NTSRowAllowEventHandler
@@ -76,7 +75,6 @@ Public Class NTSGridView
 
   Public Sub NTSSetParam(ByVal Menu As CLE__MENU, ByVal strCaption As String)
     oMenu = Menu
-    NTSCaption = strCaption
   End Sub
 
   Protected Overrides Sub OnFocusedRowChanged(ByVal e As FocusedRowChangedEventArgs)
@@ -96,9 +94,13 @@ Public Class NTSGridView
     RaiseEvent NTSBeforeRowUpdate(Me, e)
   End Sub
 
-  ''' <summary>Puts the shown list under the focused cell.</summary>
+  ''' <summary>Puts the shown list under the focused cell; a disabled cell shows none.</summary>
   Private Sub MostraLista(ByVal sender As Object, ByVal e As EventArgs)
     If Not liListCmb.Visible OrElse GridControl Is Nothing OrElse GridControl.CurrentCell Is Nothing Then Return
+    If Not FocusedColumn.Enabled Then
+      liListCmb.Visible = False
+      Return
+    End If
     If liListCmb.Parent IsNot GridControl Then GridControl.Controls.Add(liListCmb)
     Dim r As Rectangle = GridControl.GetCellDisplayRectangle(GridControl.CurrentCell.ColumnIndex, GridControl.CurrentCell.RowIndex, False)
     liListCmb.SetBounds(r.Left, r.Bottom, Math.Max(r.Width, 120), 80)
@@ -115,23 +117,20 @@ Public Class NTSGridView
     Return GetFocusedDataRow()
   End Function
 
-  ''' <summary>Adds a row to dc and shows it.</summary>
+  ''' <summary>Adds a row to the table of dc and puts the cursor on it.</summary>
   Public Sub NTSNuovo(ByVal strTag As String)
     If Not NTSAllowInsert OrElse GridControl Is Nothing Then Return
     Dim dc As BindingSource = CType(GridControl.DataSource, BindingSource)
-    dc.AddNew()
-    dc.EndEdit()
+    Dim dt As DataTable = CType(dc.List, DataView).Table
+    dt.Rows.Add(dt.NewRow)
     GridControl.Focus()
+    GridControl.CurrentCell = GridControl.Rows(GridControl.Rows.Count - 1).Cells(FocusedColumn.Name)
   End Sub
 
-  ''' <summary>
-  ''' What to do with the current row: Yes to save its changes (asking first when bAsk), No to drop
-  ''' them, Cancel to stay on it, Abort when there is nothing to save.
-  ''' </summary>
+  ''' <summary>What to do with the current row: Yes to save its changes, Abort when there is nothing to
+  ''' save. The callers ask no question (bAsk False).</summary>
   Public Function NTSSalvaRigaCorrente(ByVal dc As BindingSource, ByVal bChanged As Boolean, ByVal bAsk As Boolean) As DialogResult
-    If Not bChanged Then Return DialogResult.Abort
-    If Not bAsk Then Return DialogResult.Yes
-    Return MessageBox.Show(oMenu.App.Tr(Me, 128553000000000002, "Salvare le modifiche?"), oMenu.App.InfoError, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+    Return If(bChanged, DialogResult.Yes, DialogResult.Abort)
   End Function
 
   ''' <summary>Deletes the current row of dc, after a Yes when bAsk; oRX gets the deleted row.</summary>

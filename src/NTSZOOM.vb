@@ -14,6 +14,7 @@ Public Class NTSZOOM
   Public ReadOnly cmdOk As New Button With {.Text = "&Ok", .DialogResult = DialogResult.OK}
   Public ReadOnly cmdAnnulla As New Button With {.Text = "&Annulla", .DialogResult = DialogResult.Cancel}
   Private strChiave As String
+  Private strFastZoom As String
 
   ''' <summary>Table, code column, and the column that the CLE__PATB code filters, of each zoom.</summary>
   Private Shared Function Definizione(ByVal strZoom As String, ByVal oPatb As CLE__PATB) As String()
@@ -35,6 +36,7 @@ Public Class NTSZOOM
     Using f As New NTSZOOM
       f.Text = strZoom
       f.strChiave = d(1)
+      f.strFastZoom = oPatb.strFastZoom
       f.grZoom.DataSource = If(d(2) = "", oDati.Copia(d(0), strDitta), oDati.Copia(d(0), strDitta, d(2), d(3)))
       If f.ShowDialog() = DialogResult.OK AndAlso f.grZoom.CurrentRow IsNot Nothing Then
         strIn = NTSCStr(f.grZoom.CurrentRow.Cells(d(1)).Value)
@@ -58,7 +60,7 @@ Public Class NTSZOOM
     MyBase.OnShown(e)
     grZoom.Columns("codditt").Visible = False
     For Each r As DataGridViewRow In grZoom.Rows
-      If strIn <> "" AndAlso NTSCStr(r.Cells(strChiave).Value).StartsWith(strIn, StringComparison.OrdinalIgnoreCase) Then
+      If strFastZoom <> "" AndAlso NTSCStr(r.Cells(strChiave).Value).StartsWith(strFastZoom, StringComparison.OrdinalIgnoreCase) Then
         grZoom.CurrentCell = r.Cells(strChiave)
         Exit For
       End If

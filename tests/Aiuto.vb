@@ -8,12 +8,18 @@ Imports System.Reflection
 ''' </summary>
 Public Module Aiuto
 
-  ''' <summary>The menu and application objects of the settings, on a fresh copy of the data file.</summary>
+  ''' <summary>The menu and application objects of the settings, on a fresh copy of the data file, with
+  ''' an error log and a help file of their own. The help viewer, touch, makes the file that it is
+  ''' given: the topic "file::/topic".</summary>
   Public Function NuovoMenu() As CLE__MENU
     Dim oApp As New CLE__APP
     Dim strCopia As String = IO.Path.GetTempFileName
     IO.File.Copy(oApp.DataFile, strCopia, True)
     oApp.DataFile = strCopia
+    oApp.ErrorLogFile = strCopia & ".log"
+    oApp.HelpFile = strCopia & ".chm"
+    IO.Directory.CreateDirectory(oApp.HelpFile & "::")
+    Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", "touch")
     Return New CLE__MENU(oApp)
   End Function
 
@@ -23,6 +29,12 @@ Public Module Aiuto
     f.Activate()
     Attendi(Function() Form.ActiveForm Is f)
     Return f
+  End Function
+
+  ''' <summary>True once the help viewer has been given the window's topic.</summary>
+  Public Function GuidaAperta(ByVal oMenu As CLE__MENU, ByVal strForm As String) As Boolean
+    Attendi(Function() IO.File.Exists(oMenu.App.HelpFile & "::/" & strForm & ".htm"))
+    Return IO.File.Exists(oMenu.App.HelpFile & "::/" & strForm & ".htm")
   End Function
 
   ''' <summary>Lets the windows work until the condition holds, two seconds at most.</summary>

@@ -119,7 +119,13 @@ Public Class FRMMGARTI_FTest
     f.edAr_codart.Focus()
     Assert.Equal({"ZOOMARTICO"}, Rispondi(Sub() Premi("{F5}"), Scegli("A002")))
     Assert.Equal("A002", f.edAr_codart.Text)
+    ' On a check box, the zoom of the last editor that had the focus.
+    f.tsArti.SelectedTab = f.NtsTabPage3
+    f.ckAr_stainv.Focus()
+    Assert.Equal({"ZOOMARTICO"}, Rispondi(Sub() Premi("{F5}")))
     f.edAr_descr.Focus()
+    Assert.Empty(Rispondi(Sub() Premi("{F5}")))
+    f.ckAr_stainv.Focus()
     Assert.Empty(Rispondi(Sub() Premi("{F5}")))
     f.Close()
   End Sub
@@ -230,11 +236,9 @@ Public Class FRMMGARTI_FTest
   Public Sub A19_A20_GuidaEdEsci()
     Dim oMenu As CLE__MENU = NuovoMenu()
     Dim f As FRMMGARTI_F = Apri(oMenu)
-    Dim bGuida As Boolean
-    AddHandler f.HelpRequested, Sub() bGuida = True
     f.edAr_descr.Focus()
     f.tlbGuida.PerformClick()
-    Assert.True(bGuida)
+    Assert.True(GuidaAperta(oMenu, "FRMMGARTI_F"))
     Compila(f.edAr_descr, "")
     Assert.Single(Rispondi(Sub() f.Close()))
     Assert.True(f.Visible)

@@ -6,25 +6,32 @@ Public Class FRMMGVALATest
   End Function
 
   <Fact>
-  Public Sub V1_ApreGliAttributiDellArticoloECreaIMancanti()
+  Public Sub V1_ApreGliAttributiSalvatiOQuelliDelTipo()
     Dim f As FRMMGVALA = Apri(NuovoMenu(), "FRMMGVALA", "A001")
     Assert.Equal("A001", f.edCodart.Text)
     Assert.Equal("SEDIA IN FAGGIO", f.lbXx_codart.Text)
-    Assert.Equal(8, f.grAtt.Rows.Count)
+    Assert.Equal({"Materiale", "Peso kg", "Finitura", "Colore", "Certificazioni", "Colori disponibili"},
+                 f.grAtt.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("alv_descamp").Value))
     Assert.Equal("Faggio", f.grAtt.Rows(Riga(f, "Materiale")).Cells("xx_valore").Value)
     Assert.Contains(f.dttTipoCombo.Rows.Cast(Of DataRow), Function(r) r("cod") = "OP" AndAlso r("val") = "Opaco")
     Assert.False(f.tlbNuovo.Enabled)
     Assert.False(f.tlbCancella.Enabled)
     f.Close()
+    ' A002 has none stored: the rows of its type.
+    f = Apri(NuovoMenu(), "FRMMGVALA", "A002")
+    Assert.Equal(8, f.grAtt.Rows.Count)
+    f.Close()
   End Sub
 
   <Fact>
-  Public Sub V1_ArticoloInesistenteMessaggioEChiusura()
-    Dim f As FRMMGVALA = Nothing
-    Dim testi As List(Of String) = Rispondi(Sub() f = Apri(NuovoMenu(), "FRMMGVALA", "XXX"), Sub(x) Return)
-    Assert.Equal(2, testi.Count)
-    Assert.Contains("XXX", testi(1))
-    Assert.False(f.Visible)
+  Public Sub V1_ArticoloInesistenteOSenzaAttributiMessaggioEChiusura()
+    For Each strCodart As String In {"XXX", "KIT01"}
+      Dim f As FRMMGVALA = Nothing
+      Dim testi As List(Of String) = Rispondi(Sub() f = Apri(NuovoMenu(), "FRMMGVALA", strCodart), Sub(x) Return)
+      Assert.Equal(2, testi.Count)
+      Assert.Contains(strCodart, testi(1))
+      Assert.False(f.Visible)
+    Next
   End Sub
 
   <Fact>
@@ -44,6 +51,11 @@ Public Class FRMMGVALATest
   <Fact>
   Public Sub V3_RipristinaLasciaIlValoreSalvato()
     Dim f As FRMMGVALA = Apri(NuovoMenu(), "FRMMGVALA", "A001")
+    ' Esc, from the keyboard (SendKeys has no Esc under Mono), drops the cell's edit and leaves the keys to the window.
+    Digita(f.grAtt, Riga(f, "Materiale"), f.xx_valore, "Pino")
+    f.grAtt.EditingControl.PreProcessMessage(Message.Create(f.grAtt.EditingControl.Handle, &H100, New IntPtr(Keys.Escape), IntPtr.Zero))
+    Premi("{DOWN}")
+    Assert.Equal(Riga(f, "Peso kg"), f.grAtt.CurrentRow.Index)
     Digita(f.grAtt, Riga(f, "Materiale"), f.xx_valore, "Pino")
     Rispondi(Sub() Premi("{F8}"), Risposta(DialogResult.Yes))
     Assert.Equal("Faggio", f.grAtt.Rows(Riga(f, "Materiale")).Cells("xx_valore").Value)
@@ -53,7 +65,7 @@ Public Class FRMMGVALATest
 
   <Fact>
   Public Sub V4_IZoomPortanoLaSceltaNellaCella()
-    Dim f As FRMMGVALA = Apri(NuovoMenu(), "FRMMGVALA", "A001")
+    Dim f As FRMMGVALA = Apri(NuovoMenu(), "FRMMGVALA", "A002")
     Dim testi As List(Of String)
     f.grAtt.Focus()
     f.grAtt.CurrentCell = f.grAtt.Rows(Riga(f, "Colore")).Cells("alv_codvari")
@@ -64,45 +76,49 @@ Public Class FRMMGVALATest
     f.grAtt.CurrentCell = f.grAtt.Rows(Riga(f, "Articolo abbinato")).Cells("alv_codartl")
     Rispondi(Sub() f.tlbZoom.PerformClick(), Scegli("A002"))
     Assert.Equal("A002", f.grvAtt.GetFocusedRowCellValue(f.alv_codartl))
-    f.grAtt.CurrentCell = f.grAtt.Rows(Riga(f, "Colore")).Cells("xx_valore")
-    testi = Rispondi(Sub() f.tlbZoom.PerformClick(), Scegli("BLU"))
+    ' The zoom starts on the row of the text typed in the cell.
+    Digita(f.grAtt, Riga(f, "Colore"), f.xx_valore, "bl")
+    Rispondi(Sub() Premi("{F5}"), Sub(x) CType(x, NTSZOOM).cmdOk.PerformClick())
     Assert.Equal("BLU", f.grvAtt.GetFocusedRowCellValue(f.xx_valore))
     ' On a row whose link flag is N the article zoom does not open.
     f.grAtt.CurrentCell = f.grAtt.Rows(Riga(f, "Materiale")).Cells("alv_codartl")
     Assert.Empty(Rispondi(Sub() f.tlbZoom.PerformClick()))
     Premi("{F9}")
-    Dim rVal() As DataRow = f.oCleArti.oCld.Righe("VALARTI", "PROVA", "alv_codart", "A001", "alv_ncampo", 6)
+    Dim rVal() As DataRow = f.oCleArti.oCld.Righe("VALARTI", "PROVA", "alv_codart", "A002", "alv_ncampo", 6)
     Assert.Equal({"BLU", "Blu"}, {rVal(0)("alv_valvari"), rVal(0)("alv_desvvar")})
     f.Close()
   End Sub
 
   <Fact>
-  Public Sub V5_CtrlAAggiungeGliAttributiNuoviDelTipo()
-    Dim f As FRMMGVALA = Apri(NuovoMenu(), "FRMMGVALA", "A001")
-    Dim rDef As DataRow = f.oCleArti.oCld.dsDati.Tables("ATTRTIPA").Rows(0)
-    Dim rNuova As DataRow = rDef.Table.NewRow
-    rNuova.ItemArray = rDef.ItemArray
-    rNuova("alv_ncampo") = 9
-    rNuova("alv_descamp") = "Garanzia"
-    rDef.Table.Rows.Add(rNuova)
-    f.Activate()
+  Public Sub V5_CtrlAAggiungeGliAttributiMancantiDelTipo()
+    Dim oMenu As CLE__MENU = NuovoMenu()
+    Dim strAttributi() As String = {"Materiale", "Peso kg", "Data introduzione", "Finitura", "Articolo abbinato", "Colore", "Certificazioni", "Colori disponibili"}
+    Dim f As FRMMGVALA = Apri(oMenu, "FRMMGVALA", "A001")
     f.grAtt.Focus()
     Premi("^a")
-    Application.DoEvents()
-    Assert.Equal(9, f.grAtt.Rows.Count)
-    Assert.Equal("Garanzia", f.grAtt.Rows(8).Cells("alv_descamp").Value)
+    Assert.Equal(strAttributi, f.grAtt.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("alv_descamp").Value))
+    Premi("{F9}")
+    f.Close()
+    ' Stored, they come again in their order.
+    f = Apri(oMenu, "FRMMGVALA", "A001")
+    Assert.Equal(strAttributi, f.grAtt.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("alv_descamp").Value))
     f.Close()
   End Sub
 
   <Fact>
   Public Sub V6_RegoleDiRiga()
     Dim f As FRMMGVALA = Apri(NuovoMenu(), "FRMMGVALA", "A001")
+    f.grAtt.Focus()
+    Premi("^a")
     f.grAtt.CurrentCell = f.grAtt.Rows(Riga(f, "Articolo abbinato")).Cells("alv_descamp")
     Assert.True(f.alv_codartl.Enabled AndAlso f.xx_codartl.Enabled)
+    Assert.Equal(True, f.grAtt.CurrentRow.Cells("alv_linkpr").FormattedValue)
     f.grAtt.CurrentCell = f.grAtt.Rows(Riga(f, "Materiale")).Cells("alv_descamp")
     Assert.False(f.alv_codartl.Enabled OrElse f.xx_codartl.Enabled)
     Assert.True(f.xx_valore.Enabled)
     Assert.False(f.xx_valcombo.Enabled)
+    f.grAtt.CurrentCell = f.grAtt.CurrentRow.Cells("xx_valcombo")
+    Assert.False(f.grvAtt.liListCmb.Visible)
     f.grAtt.CurrentCell = f.grAtt.Rows(Riga(f, "Certificazioni")).Cells("alv_descamp")
     Assert.False(f.alv_codartl.Enabled)
     f.grAtt.CurrentCell = f.grAtt.Rows(Riga(f, "Finitura")).Cells("xx_valcombo")
@@ -133,15 +149,11 @@ Public Class FRMMGVALATest
   Public Sub V8_GuidaEdEsci()
     Dim oMenu As CLE__MENU = NuovoMenu()
     Dim f As FRMMGVALA = Apri(oMenu, "FRMMGVALA", "A001")
-    Dim bGuida As Boolean
-    AddHandler f.HelpRequested, Sub() bGuida = True
-    f.grAtt.Focus()
-    Premi("{F5}")
-    f.tlbGuida.PerformClick()
-    Application.DoEvents()
-    Assert.True(bGuida)
-    ' A number attribute refuses a text: the window stays open with the message.
+    ' F1 reaches the window also while a cell is edited.
     Digita(f.grAtt, Riga(f, "Peso kg"), f.xx_valore, "molto")
+    f.tlbGuida.PerformClick()
+    Assert.True(GuidaAperta(oMenu, "FRMMGVALA"))
+    ' A number attribute refuses a text: the window stays open with the message.
     Assert.Single(Rispondi(Sub() f.tlbEsci.PerformClick()))
     Assert.True(f.Visible)
     Rispondi(Sub() f.tlbRipristina.PerformClick(), Risposta(DialogResult.Yes))

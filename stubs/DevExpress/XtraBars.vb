@@ -31,11 +31,6 @@ Namespace XtraBars
 
   Public Class ItemClickEventArgs
     Inherits EventArgs
-    Public ReadOnly Item As BarItem
-
-    Public Sub New(ByVal item As BarItem)
-      Me.Item = item
-    End Sub
   End Class
 
   Public Delegate Sub ItemClickEventHandler(ByVal sender As Object, ByVal e As ItemClickEventArgs)
@@ -107,7 +102,7 @@ Namespace XtraBars
 
     ''' <summary>Raises ItemClick, as a click on a link or the shortcut does, when the item is enabled.</summary>
     Public Sub PerformClick()
-      If bEnabled Then RaiseEvent ItemClick(Me, New ItemClickEventArgs(Me))
+      If bEnabled Then RaiseEvent ItemClick(Me, New ItemClickEventArgs)
     End Sub
 
     Friend Overridable Function CreaLink(ByVal bMenu As Boolean) As ToolStripItem

@@ -126,7 +126,7 @@ Namespace XtraGrid
       If CurrentCell.RowIndex <> nPrec AndAlso oRigaPrec IsNot Nothing Then
         If oRigaPrec.IsEdit Then oRigaPrec.EndEdit()
         If oRigaPrec.Row.RowState = DataRowState.Added OrElse oRigaPrec.Row.RowState = DataRowState.Modified Then
-          Dim a As New RowAllowEventArgs(nPrec)
+          Dim a As New RowAllowEventArgs
           Dim nRigaNuova As Integer = CurrentCell.RowIndex, nColNuova As Integer = CurrentCell.ColumnIndex
           bRicrea = True
           Try
@@ -143,9 +143,26 @@ Namespace XtraGrid
       nRiga = CurrentCell.RowIndex
       oColonna = Vista.FocusedColumn
       oRigaPrec = TryCast(CurrentRow.DataBoundItem, DataRowView)
-      If nRiga <> nPrec Then Vista.OnFocusedRowChanged(New FocusedRowChangedEventArgs(nPrec, nRiga))
-      If oColonna IsNot oPrec Then Vista.OnFocusedColumnChanged(New FocusedColumnChangedEventArgs(oPrec, oColonna))
+      If nRiga <> nPrec Then Vista.OnFocusedRowChanged(New FocusedRowChangedEventArgs)
+      If oColonna IsNot oPrec Then Vista.OnFocusedColumnChanged(New FocusedColumnChangedEventArgs)
     End Sub
+
+    ''' <summary>A key that ends the cell's edit (Esc) leaves the focus on the grid: Mono's grid leaves it on
+    ''' the editor that it closed, and no key reaches the window.</summary>
+    Protected Overrides Function ProcessDataGridViewKey(ByVal e As KeyEventArgs) As Boolean
+      Dim bEdit As Boolean = IsCurrentCellInEditMode
+      ProcessDataGridViewKey = MyBase.ProcessDataGridViewKey(e)
+      If bEdit AndAlso Not IsCurrentCellInEditMode Then Focus()
+    End Function
+
+    ''' <summary>While a cell is edited, Mono's grid keeps every key from the window's KeyPreview, which
+    ''' is how sent keys reach it: a function key goes to the window's command keys, as a key from the
+    ''' keyboard does.</summary>
+    Protected Overrides Function ProcessKeyPreview(ByRef m As Message) As Boolean
+      Dim k As Keys = CType(m.WParam.ToInt32, Keys)
+      If m.Msg = &H100 AndAlso IsCurrentCellInEditMode AndAlso k >= Keys.F1 AndAlso k <= Keys.F24 AndAlso ProcessCmdKey(m, k Or ModifierKeys) Then Return True
+      Return MyBase.ProcessKeyPreview(m)
+    End Function
 
     ''' <summary>A combo cell shows the description of its code.</summary>
     Protected Overrides Sub OnCellFormatting(ByVal e As DataGridViewCellFormattingEventArgs)
@@ -254,7 +271,7 @@ Namespace XtraGrid
             .DataSource = r.DataSource, .DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing}
         ElseIf TypeOf oColumnEdit Is RepositoryItemCheckEdit Then
           Dim r As RepositoryItemCheckEdit = CType(oColumnEdit, RepositoryItemCheckEdit)
-          Colonna = New DataGridViewCheckBoxColumn With {.TrueValue = r.ValueChecked, .FalseValue = r.ValueUnchecked}
+          Colonna = New DataGridViewCheckBoxColumn With {.CellTemplate = New CellaCheck, .TrueValue = r.ValueChecked, .FalseValue = r.ValueUnchecked}
         Else
           Colonna = New DataGridViewTextBoxColumn With {.MaxInputLength = If(nMaxLength > 0, nMaxLength, 32767)}
           Colonna.DefaultCellStyle.Format = strFormato
@@ -266,6 +283,22 @@ Namespace XtraGrid
         Colonna.SortMode = DataGridViewColumnSortMode.NotSortable
         Colonna.ReadOnly = Not Modificabile
         Return Colonna
+      End Function
+    End Class
+
+    ''' <summary>A check cell over a column of two codes: Mono's check cell shows and stores only True
+    ''' and False, so the codes are turned into those and back.</summary>
+    Friend Class CellaCheck
+      Inherits DataGridViewCheckBoxCell
+
+      Protected Overrides Function GetValue(ByVal rowIndex As Integer) As Object
+        Dim v As Object = MyBase.GetValue(rowIndex)
+        Return If(v Is Nothing OrElse TypeOf v Is Boolean, v, v.Equals(TrueValue))
+      End Function
+
+      Public Overrides Function ParseFormattedValue(ByVal formattedValue As Object, ByVal cellStyle As DataGridViewCellStyle,
+                                                    ByVal formattedValueTypeConverter As TypeConverter, ByVal valueTypeConverter As TypeConverter) As Object
+        Return If(CBool(formattedValue), TrueValue, FalseValue)
       End Function
     End Class
 
@@ -294,34 +327,15 @@ Namespace XtraGrid
 
     Public Class RowAllowEventArgs
       Inherits EventArgs
-      Public ReadOnly RowHandle As Integer
       Public Allow As Boolean = True
-
-      Public Sub New(ByVal rowHandle As Integer)
-        Me.RowHandle = rowHandle
-      End Sub
     End Class
 
     Public Class FocusedRowChangedEventArgs
       Inherits EventArgs
-      Public ReadOnly PrevFocusedRowHandle As Integer
-      Public ReadOnly FocusedRowHandle As Integer
-
-      Public Sub New(ByVal prev As Integer, ByVal focused As Integer)
-        PrevFocusedRowHandle = prev
-        FocusedRowHandle = focused
-      End Sub
     End Class
 
     Public Class FocusedColumnChangedEventArgs
       Inherits EventArgs
-      Public ReadOnly PrevFocusedColumn As GridColumn
-      Public ReadOnly FocusedColumn As GridColumn
-
-      Public Sub New(ByVal prev As GridColumn, ByVal focused As GridColumn)
-        PrevFocusedColumn = prev
-        FocusedColumn = focused
-      End Sub
     End Class
 
     Public Class BaseView
@@ -387,10 +401,6 @@ Namespace XtraGrid
       Public ShowGroupPanel As Boolean = True
     End Class
 
-    Public Delegate Sub RowAllowEventHandler(ByVal sender As Object, ByVal e As RowAllowEventArgs)
-    Public Delegate Sub FocusedRowChangedEventHandler(ByVal sender As Object, ByVal e As FocusedRowChangedEventArgs)
-    Public Delegate Sub FocusedColumnChangedEventHandler(ByVal sender As Object, ByVal e As FocusedColumnChangedEventArgs)
-
     ''' <summary>The rows and columns of a grid: the focused cell, its value and the user's moves.</summary>
     Public Class GridView
       Inherits BaseView
@@ -406,36 +416,27 @@ Namespace XtraGrid
       Public ReadOnly OptionsSelection As New OptionsSelection
       Public ReadOnly OptionsView As New OptionsView
       Public ReadOnly Columns As GridColumnCollection
-      Public Event FocusedRowChanged As FocusedRowChangedEventHandler
-      Public Event FocusedColumnChanged As FocusedColumnChangedEventHandler
-      Public Event BeforeRowUpdate As RowAllowEventHandler
 
       Public Sub New()
         Columns = New GridColumnCollection(Me)
       End Sub
 
+      ''' <summary>The view hears of a move to another row or column, and of leaving a changed row.</summary>
       Protected Friend Overridable Sub OnFocusedRowChanged(ByVal e As FocusedRowChangedEventArgs)
-        RaiseEvent FocusedRowChanged(Me, e)
       End Sub
 
       Protected Friend Overridable Sub OnFocusedColumnChanged(ByVal e As FocusedColumnChangedEventArgs)
-        RaiseEvent FocusedColumnChanged(Me, e)
       End Sub
 
       Protected Friend Overridable Sub OnBeforeRowUpdate(ByVal e As RowAllowEventArgs)
-        RaiseEvent BeforeRowUpdate(Me, e)
       End Sub
 
-      Public Property FocusedColumn As GridColumn
+      ''' <summary>The column of the focused cell; with no rows, the first column.</summary>
+      Public ReadOnly Property FocusedColumn As GridColumn
         Get
-          If GridControl Is Nothing OrElse GridControl.CurrentCell Is Nothing Then Return Nothing
-          Return CType(GridControl.Columns(GridControl.CurrentCell.ColumnIndex).Tag, GridColumn)
+          If GridControl Is Nothing OrElse GridControl.Columns.Count = 0 Then Return Nothing
+          Return CType(GridControl.Columns(If(GridControl.CurrentCell Is Nothing, 0, GridControl.CurrentCell.ColumnIndex)).Tag, GridColumn)
         End Get
-        Set(ByVal value As GridColumn)
-          If value.Colonna IsNot Nothing AndAlso value.Colonna.DataGridView Is GridControl AndAlso GridControl.CurrentRow IsNot Nothing Then
-            GridControl.CurrentCell = GridControl.CurrentRow.Cells(value.Colonna.Index)
-          End If
-        End Set
       End Property
 
       Public Function GetFocusedDataRow() As DataRow
