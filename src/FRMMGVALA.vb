@@ -485,6 +485,7 @@ Public Class FRMMGVALA
             End If
 
             rx = grvAtt.NTSGetCurrentDataRow()
+            If rx Is Nothing Then Exit Sub
             ' The linked item columns stay editable only when the row allows a product link and is
             ' not a multi-value row.
             If NTSCStr(rx("alv_linkpr")) = "N" Or NTSCStr(rx("alv_multi")) = "F" Then

@@ -127,6 +127,9 @@ Public Class FRMMGVALATest
     Assert.True(f.grvAtt.liListCmb.Visible)
     Assert.Equal(3, f.grvAtt.liListCmb.Items.Count)
     Assert.Equal("OP", f.grvAtt.liListCmb.SelectedValue)
+    ' With no row focused, the row rules have nothing to read: no error.
+    f.grAtt.CurrentCell = Nothing
+    Assert.Empty(Rispondi(Sub() f.grvAtt_NTSFocusedRowChanged(f.grvAtt, Nothing)))
     f.Close()
   End Sub
 
