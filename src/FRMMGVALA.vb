@@ -194,8 +194,8 @@ Public Class FRMMGVALA
 
     Public Overridable Sub cmdValori_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdValori.Click
 
-        Dim oCleValeo As CLE__CLDP = New CLE__CLDP
-        Dim A As FRMMGVAL2 = Nothing
+        Dim oCallParamsVal2 As CLE__CLDP = New CLE__CLDP
+        Dim frmVal2 As FRMMGVAL2 = Nothing
 
         Try
 
@@ -225,17 +225,17 @@ Public Class FRMMGVALA
 
             ' The child window is disposed in Finally, and focus returns to the grid whatever
             ' happened.
-            A = NTSNewFormModal("FRMMGVAL2")
-            A.Init(oMenu, oCleValeo, DittaCorrente, Nothing)
-            A.InitEntity(oCleArti)
+            frmVal2 = NTSNewFormModal("FRMMGVAL2")
+            frmVal2.Init(oMenu, oCallParamsVal2, DittaCorrente, Nothing)
+            frmVal2.InitEntity(oCleArti)
 
-            A.ShowDialog()
+            frmVal2.ShowDialog()
 
         Catch exc As Exception
             GestError(exc, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
         Finally
-            If Not A Is Nothing Then A.Dispose()
-            A = Nothing
+            If Not frmVal2 Is Nothing Then frmVal2.Dispose()
+            frmVal2 = Nothing
             grvAtt.Focus()
         End Try
 
