@@ -74,7 +74,7 @@ Public Class FRMMGSECF
 
         Catch ex As Exception
 
-            Dim StrErr As String = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+            GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
 
         End Try
 
@@ -111,7 +111,7 @@ Public Class FRMMGSECF
         Catch ex As Exception
             Cursor = Cursors.Default
 
-            Dim StrErr As String = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+            GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
 
 
         End Try
@@ -152,7 +152,7 @@ Public Class FRMMGSECF
     Catch ex As Exception
       Cursor = Cursors.Default
 
-      Dim StrErr As String = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+      GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
 
     End Try
 
@@ -175,7 +175,7 @@ Public Class FRMMGSECF
 
       Cursor = Cursors.Default
 
-      Dim StrErr As String = GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
+      GestError(ex, Me, "", oApp.InfoError, oApp.ErrorLogFile, True)
 
     End Try
 

@@ -265,17 +265,14 @@ Public Class FRMMGVALA
 
     Public Overridable Sub tlbCancella_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tlbCancella.ItemClick
 
-        Dim oRX As DataRow
-
         Try
 
 
             If dsVala.Tables("VALARTI").Rows.Count = 0 Then Exit Sub
             If grvAtt.NTSGetCurrentDataRow Is Nothing Then Exit Sub
-            oRX = Nothing
             ' When NTSDeleteRigaCorrente returns False, nothing was removed. Otherwise the
             ' deletion is written at once through ValaSalva(True).
-            If Not grvAtt.NTSDeleteRigaCorrente(dcVala, True, oRX) Then Exit Sub
+            If Not grvAtt.NTSDeleteRigaCorrente(dcVala, True, Nothing) Then Exit Sub
 
             oCleArti.ValaSalva(True)
 

@@ -1,13 +1,13 @@
 ''' <summary>The article window, as the start opens it.</summary>
 Public Class FRMMGARTI_FTest
 
-  ''' <summary>The rows of the lookup window that the action opens, a cell of each joined with "|".</summary>
+  ''' <summary>The column's cell of each row of the lookup window that the action opens.</summary>
   Private Function Lista(ByVal azione As Action, ByVal strColonna As String) As String()
     Dim righe As String() = Nothing
-    Dim testi As List(Of String) = Rispondi(azione, Sub(x)
-                                                      righe = CType(x, NTSZOOM).grZoom.Rows.Cast(Of DataGridViewRow).Select(Function(r) NTSCStr(r.Cells(strColonna).Value)).ToArray
-                                                      x.Close()
-                                                    End Sub)
+    Rispondi(azione, Sub(x)
+                       righe = CType(x, NTSZOOM).grZoom.Rows.Cast(Of DataGridViewRow).Select(Function(r) NTSCStr(r.Cells(strColonna).Value)).ToArray
+                       x.Close()
+                     End Sub)
     Return righe
   End Function
 
