@@ -234,7 +234,7 @@ Partial Public Class FRMMGVAL2
             ' The control is matched by its type name, and the text box test runs first. Any type
             ' name containing "NTSGrid" takes the grid branch.
             If Ctl.GetType.ToString.IndexOf("NTSTextBox") > -1 Then
-                SetFastZoom(CType(Ctl, NTSTextBox).Text, oCleZoom)
+                SetFastZoom(Ctl.Text, oCleZoom)
                 CType(Ctl, NTSTextBox).Zoom()
             ElseIf Ctl.GetType.ToString.IndexOf("NTSGrid") > -1 Then
                 SetFastZoom(NTSCStr(CType(CType(Ctl, NTSGrid).DefaultView, NTSGridView).EditingValue), oCleZoom)
