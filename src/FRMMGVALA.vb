@@ -495,7 +495,7 @@ Public Class FRMMGVALA
 
             ' Rows with alv_tipcamp 20 are edited through xx_valcombo and all other rows through
             ' xx_valore. Only one of the two columns is enabled at a time.
-            If NTSCInt(rx("alv_tipcamp")) = 20 Then
+            If NTSCInt(rx("alv_tipcamp")) = CLEMGARTI.TIPO_COMBO Then
                 xx_valore.Enabled = False
 
                 xx_valcombo.Enabled = True
