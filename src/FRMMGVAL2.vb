@@ -50,7 +50,6 @@ Partial Public Class FRMMGVAL2
     Public dtrVal2 As DataRow() = Nothing
 
  
-    'Verificato
     Public Sub InitControls()
         InitControlsBeginEndInit(Me, False)
 
@@ -166,7 +165,6 @@ Partial Public Class FRMMGVAL2
         End Try
     End Sub
 
-    'Verificato
     Public Sub FRMMGVAL2_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
             ' Errors during disposal are ignored so that closing always completes.
