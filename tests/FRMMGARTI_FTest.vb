@@ -12,7 +12,7 @@ Public Class FRMMGARTI_FTest
   End Function
 
   <Fact>
-  Public Sub A1_ApreIlPrimoArticoloConTuttiIControlliLegati()
+  Public Sub ApreIlPrimoArticoloConTuttiIControlliLegati()
     Dim f As FRMMGARTI_F = Apri(NuovoMenu())
     For Each fi As Reflection.FieldInfo In GetType(FRMMGARTI_F).GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).
         Where(Function(x) x.FieldType.Namespace.StartsWith("SytaVan") OrElse x.FieldType.Namespace.StartsWith("DevExpress"))
@@ -28,7 +28,7 @@ Public Class FRMMGARTI_FTest
   End Sub
 
   <Fact>
-  Public Sub A2_ScorreGliArticoliSalvandoPrima()
+  Public Sub ScorreGliArticoliSalvandoPrima()
     Dim oMenu As CLE__MENU = NuovoMenu()
     Dim f As FRMMGARTI_F = Apri(oMenu)
     f.tlbPrecedente.PerformClick()
@@ -46,7 +46,7 @@ Public Class FRMMGARTI_FTest
   End Sub
 
   <Fact>
-  Public Sub A3_ApriDallaRicerca()
+  Public Sub ApriDallaRicerca()
     Dim f As FRMMGARTI_F = Apri(NuovoMenu())
     Assert.Equal({"ZOOMARTICO"}, Rispondi(Sub() f.tlbApri.PerformClick(), Scegli("KIT01")))
     Assert.Equal("KIT01", f.edAr_codart.Text)
@@ -56,7 +56,7 @@ Public Class FRMMGARTI_FTest
   End Sub
 
   <Fact>
-  Public Sub A4_NuovoSalvatoERifiutato()
+  Public Sub NuovoSalvatoERifiutato()
     Dim oMenu As CLE__MENU = NuovoMenu()
     Dim f As FRMMGARTI_F = Apri(oMenu)
     f.tlbNuovo.PerformClick()
@@ -80,7 +80,7 @@ Public Class FRMMGARTI_FTest
   End Sub
 
   <Fact>
-  Public Sub A5_CancellaDopoConferma()
+  Public Sub CancellaDopoConferma()
     Dim oMenu As CLE__MENU = NuovoMenu()
     Dim f As FRMMGARTI_F = Apri(oMenu)
     Rispondi(Sub() f.tlbCancella.PerformClick(), Risposta(DialogResult.No))
@@ -93,7 +93,7 @@ Public Class FRMMGARTI_FTest
   End Sub
 
   <Fact>
-  Public Sub A6_RipristinaLasciaCadereLeModifiche()
+  Public Sub RipristinaLasciaCadereLeModifiche()
     Dim f As FRMMGARTI_F = Apri(NuovoMenu())
     Compila(f.edAr_descr, "ALTRO")
     f.tlbRipristina.PerformClick()
@@ -102,7 +102,7 @@ Public Class FRMMGARTI_FTest
   End Sub
 
   <Fact>
-  Public Sub A7_DuplicaConUnCodiceNuovo()
+  Public Sub DuplicaConUnCodiceNuovo()
     Dim oMenu As CLE__MENU = NuovoMenu()
     Dim f As FRMMGARTI_F = Apri(oMenu)
     Assert.Equal(2, Rispondi(Sub() f.tlbDuplica.PerformClick(), Scrivi("A002")).Count)
@@ -114,7 +114,7 @@ Public Class FRMMGARTI_FTest
   End Sub
 
   <Fact>
-  Public Sub A8_F5SulCodiceApreLaRicerca()
+  Public Sub F5SulCodiceApreLaRicerca()
     Dim f As FRMMGARTI_F = Apri(NuovoMenu())
     f.edAr_codart.Focus()
     Assert.Equal({"ZOOMARTICO"}, Rispondi(Sub() Premi("{F5}"), Scegli("A002")))
@@ -131,7 +131,7 @@ Public Class FRMMGARTI_FTest
   End Sub
 
   <Fact>
-  Public Sub A9_CodiceClienteFornitore()
+  Public Sub CodiceClienteFornitore()
     Dim f As FRMMGARTI_F = Apri(NuovoMenu())
     f.tlbUltimo.PerformClick()
     Rispondi(Sub() f.cmdCodarfo.PerformClick(), Sub(x) CType(x, FRMMGSECF).cmdAnnulla.PerformClick())
@@ -150,7 +150,7 @@ Public Class FRMMGARTI_FTest
   End Sub
 
   <Fact>
-  Public Sub A10_ImmagineSceltaEMostrata()
+  Public Sub ImmagineSceltaEMostrata()
     Dim f As FRMMGARTI_F = Apri(NuovoMenu())
     Dim strFile As String = IO.Path.GetTempFileName & ".png"
     Using b As New Bitmap(40, 30)
@@ -172,7 +172,7 @@ Public Class FRMMGARTI_FTest
   End Sub
 
   <Fact>
-  Public Sub A11_InvioPassaAlCampoSeguenteTranneNelleNote()
+  Public Sub InvioPassaAlCampoSeguenteTranneNelleNote()
     Dim f As FRMMGARTI_F = Apri(NuovoMenu())
     f.edAr_descr.Focus()
     Premi("{ENTER}")
@@ -188,7 +188,7 @@ Public Class FRMMGARTI_FTest
   End Sub
 
   <Fact>
-  Public Sub A12_A18_ListeDellArticolo()
+  Public Sub ListeDellArticolo()
     Dim f As FRMMGARTI_F = Apri(NuovoMenu())
     Assert.Equal({"1", "2"}, Lista(Sub() f.cmdProgressivi.PerformClick(), "ap_magaz"))
     Assert.Contains("Esistenza: 14", Rispondi(Sub() f.cmdProgtot.PerformClick())(0))
@@ -199,7 +199,7 @@ Public Class FRMMGARTI_FTest
   End Sub
 
   <Fact>
-  Public Sub A15_KitSoloPerGliArticoliKit()
+  Public Sub KitSoloPerGliArticoliKit()
     Dim f As FRMMGARTI_F = Apri(NuovoMenu())
     Assert.Contains("kit", Rispondi(Sub() f.tlbKit.PerformClick())(0))
     f.tlbUltimo.PerformClick()
@@ -208,7 +208,7 @@ Public Class FRMMGARTI_FTest
   End Sub
 
   <Fact>
-  Public Sub A16_SimulazionePrezziRicaricoEMargine()
+  Public Sub SimulazionePrezziRicaricoEMargine()
     Dim f As FRMMGARTI_F = Apri(NuovoMenu())
     Dim testi As List(Of String) = Rispondi(Sub() f.tlbSimula.PerformClick(), Scrivi("100"))
     Assert.Contains("Prezzo 1: 140", testi(1))
@@ -220,7 +220,7 @@ Public Class FRMMGARTI_FTest
   End Sub
 
   <Fact>
-  Public Sub A17_EtichettaInAnteprima()
+  Public Sub EtichettaInAnteprima()
     Dim f As FRMMGARTI_F = Apri(NuovoMenu())
     Dim frmAnteprima As BitmapPrintPreviewDialog = Nothing
     Rispondi(Sub() f.tlbStampaEtichette.PerformClick(), Sub(x)
@@ -233,7 +233,7 @@ Public Class FRMMGARTI_FTest
   End Sub
 
   <Fact>
-  Public Sub A19_A20_GuidaEdEsci()
+  Public Sub GuidaEdEsci()
     Dim oMenu As CLE__MENU = NuovoMenu()
     Dim f As FRMMGARTI_F = Apri(oMenu)
     f.edAr_descr.Focus()

@@ -2,7 +2,7 @@
 Public Class FRMMGSECFTest
 
   <Fact>
-  Public Sub S1_OkMaiuscoloVuotoRifiutatoAnnulla()
+  Public Sub OkMaiuscoloVuotoRifiutatoAnnulla()
     Dim f As FRMMGARTI_F = Apri(NuovoMenu())
     Dim frm As FRMMGSECF = Nothing
     Rispondi(Sub() f.cmdCodarfo.PerformClick(), Sub(x)

@@ -17,7 +17,7 @@ Public Class FRMMGVAL2Test
   End Function
 
   <Fact>
-  Public Sub M1_ApreIValoriDellAttributo()
+  Public Sub ApreIValoriDellAttributo()
     ConValori(NuovoMenu(), "Certificazioni", Sub(frm)
                                                 Assert.Equal({"CE", "ISO 9001"}, Valori(frm))
                                                 frm.Close()
@@ -25,7 +25,7 @@ Public Class FRMMGVAL2Test
   End Sub
 
   <Fact>
-  Public Sub M2_NuovoSalvaCancellaRipristina()
+  Public Sub NuovoSalvaCancellaRipristina()
     Dim oMenu As CLE__MENU = NuovoMenu()
     ConValori(oMenu, "Certificazioni", Sub(frm)
                                           frm.grMulti.Focus()
@@ -49,7 +49,7 @@ Public Class FRMMGVAL2Test
   End Sub
 
   <Fact>
-  Public Sub M3_ZoomArticoloEValoreVariante()
+  Public Sub ZoomArticoloEValoreVariante()
     Dim oMenu As CLE__MENU = NuovoMenu()
     ' A002 has no values stored: the first one takes the attribute's row in FRMMGVALA.
     ConValori(oMenu, "Colori disponibili", Sub(frm)
@@ -71,7 +71,7 @@ Public Class FRMMGVAL2Test
   End Sub
 
   <Fact>
-  Public Sub M4_GuidaEdEsci()
+  Public Sub GuidaEdEsci()
     Dim oMenu As CLE__MENU = NuovoMenu()
     ConValori(oMenu, "Certificazioni", Sub(frm)
                                           frm.grMulti.Focus()

@@ -6,7 +6,7 @@ Public Class FRMMGVALATest
   End Function
 
   <Fact>
-  Public Sub V1_ApreGliAttributiSalvatiOQuelliDelTipo()
+  Public Sub ApreGliAttributiSalvatiOQuelliDelTipo()
     Dim f As FRMMGVALA = Apri(NuovoMenu(), "FRMMGVALA", "A001")
     Assert.Equal("A001", f.edCodart.Text)
     Assert.Equal("SEDIA IN FAGGIO", f.lbXx_codart.Text)
@@ -24,7 +24,7 @@ Public Class FRMMGVALATest
   End Sub
 
   <Fact>
-  Public Sub V1_ArticoloInesistenteOSenzaAttributiMessaggioEChiusura()
+  Public Sub ArticoloInesistenteOSenzaAttributiMessaggioEChiusura()
     For Each strCodart As String In {"XXX", "KIT01"}
       Dim f As FRMMGVALA = Nothing
       Dim testi As List(Of String) = Rispondi(Sub() f = Apri(NuovoMenu(), "FRMMGVALA", strCodart), Sub(x) Return)
@@ -35,7 +35,7 @@ Public Class FRMMGVALATest
   End Sub
 
   <Fact>
-  Public Sub V2_UnValoreSalvatoStaNellaSuaColonnaEtorna()
+  Public Sub UnValoreSalvatoStaNellaSuaColonnaEtorna()
     Dim oMenu As CLE__MENU = NuovoMenu()
     Dim f As FRMMGVALA = Apri(oMenu, "FRMMGVALA", "A001")
     Digita(f.grAtt, Riga(f, "Peso kg"), f.xx_valore, "7.25")
@@ -49,7 +49,7 @@ Public Class FRMMGVALATest
   End Sub
 
   <Fact>
-  Public Sub V3_RipristinaLasciaIlValoreSalvato()
+  Public Sub RipristinaLasciaIlValoreSalvato()
     Dim f As FRMMGVALA = Apri(NuovoMenu(), "FRMMGVALA", "A001")
     ' Esc, from the keyboard (SendKeys has no Esc under Mono), drops the cell's edit and leaves the keys to the window.
     Digita(f.grAtt, Riga(f, "Materiale"), f.xx_valore, "Pino")
@@ -64,7 +64,7 @@ Public Class FRMMGVALATest
   End Sub
 
   <Fact>
-  Public Sub V4_IZoomPortanoLaSceltaNellaCella()
+  Public Sub IZoomPortanoLaSceltaNellaCella()
     Dim f As FRMMGVALA = Apri(NuovoMenu(), "FRMMGVALA", "A002")
     Dim testi As List(Of String)
     f.grAtt.Focus()
@@ -90,7 +90,7 @@ Public Class FRMMGVALATest
   End Sub
 
   <Fact>
-  Public Sub V5_CtrlAAggiungeGliAttributiMancantiDelTipo()
+  Public Sub CtrlAAggiungeGliAttributiMancantiDelTipo()
     Dim oMenu As CLE__MENU = NuovoMenu()
     Dim strAttributi() As String = {"Materiale", "Peso kg", "Data introduzione", "Finitura", "Articolo abbinato", "Colore", "Certificazioni", "Colori disponibili"}
     Dim f As FRMMGVALA = Apri(oMenu, "FRMMGVALA", "A001")
@@ -106,7 +106,7 @@ Public Class FRMMGVALATest
   End Sub
 
   <Fact>
-  Public Sub V6_RegoleDiRiga()
+  Public Sub RegoleDiRiga()
     Dim f As FRMMGVALA = Apri(NuovoMenu(), "FRMMGVALA", "A001")
     f.grAtt.Focus()
     Premi("^a")
@@ -134,7 +134,7 @@ Public Class FRMMGVALATest
   End Sub
 
   <Fact>
-  Public Sub V7_ValoriMultipliSoloSullaRigaF()
+  Public Sub ValoriMultipliSoloSullaRigaF()
     Dim f As FRMMGVALA = Apri(NuovoMenu(), "FRMMGVALA", "A001")
     Dim frmVal2 As FRMMGVAL2 = Nothing
     f.grAtt.CurrentCell = f.grAtt.Rows(Riga(f, "Materiale")).Cells("alv_descamp")
@@ -149,7 +149,7 @@ Public Class FRMMGVALATest
   End Sub
 
   <Fact>
-  Public Sub V8_GuidaEdEsci()
+  Public Sub GuidaEdEsci()
     Dim oMenu As CLE__MENU = NuovoMenu()
     Dim f As FRMMGVALA = Apri(oMenu, "FRMMGVALA", "A001")
     ' F1 reaches the window also while a cell is edited.
