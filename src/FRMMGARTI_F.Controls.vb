@@ -14,12 +14,6 @@ Partial Public Class FRMMGARTI_F
 
 #Region " Variabili Form "
 
-    ''' <summary>
-    ''' WithEvents lets handlers bind to these controls through Handles clauses. Removing it from a
-    ''' field breaks compilation of any Handles clause that names that field. Assigning a new
-    ''' control to a WithEvents field moves those handlers from the old instance to the new one, so
-    ''' replacing a control at run time keeps its handlers attached.
-    ''' </summary>
     Public WithEvents pnTabpag6 As NTSPanel
     Public WithEvents NtsTabPage7 As NTSTabPage
     Public WithEvents pnTabpag7 As NTSPanel
@@ -74,11 +68,6 @@ Partial Public Class FRMMGARTI_F
     Public WithEvents edAr_codalt As NTSTextBoxStr
     Public WithEvents edAr_descr As NTSTextBoxStr
     Public WithEvents edAr_codart As NTSTextBoxStr
-    ''' <summary>
-    ''' These three fields hold embedded panels with their own types, so they keep WithEvents like
-    ''' the plain editors do, and any handler bound to them follows whatever instance the field
-    ''' holds.
-    ''' </summary>
     Public WithEvents ceListini As NTSXXLIST
     Public WithEvents ceSconti As NTSXXSCON
     Public WithEvents ceProvvig As NTSXXPROV

@@ -5,11 +5,6 @@ Imports System.Math
 Partial Public Class FRMMGARTI_F
     Inherits FRM__CHIL
 
-    ''' <summary>
-    ''' WithEvents fields re-bind their Handles-clause handlers whenever a new object is assigned to
-    ''' them. Assigning Nothing detaches those handlers, and no events are raised while a field is
-    ''' Nothing.
-    ''' </summary>
     Public WithEvents lbXx_clascon As NTSLabel
     Public WithEvents lbXx_claprov As NTSLabel
     Public WithEvents lbAr_claprov As NTSLabel
@@ -47,22 +42,11 @@ Partial Public Class FRMMGARTI_F
     Dim ModuliPtnExt_P As Integer = &H0
 
 
-    ''' <summary>
-    ''' oCleArti, dsArti and oCallParams start as Nothing. Any member access before they are
-    ''' assigned throws NullReferenceException.
-    ''' </summary>
     Public oCleArti As CLEMGARTI
 
     Public dsArti As DataSet                   'Datatset principale
     Public oCallParams As CLE__CLDP            'Passaggio parametri e valori per la maschera
-    ''' <summary>
-    ''' This is created together with the form, so it is never Nothing, even before a DataSource is
-    ''' set on it.
-    ''' </summary>
     Public dcArti As New BindingSource         'datasource principale
-    ''' <summary>
-    ''' As an Integer field this starts at 0 until something assigns it.
-    ''' </summary>
     Public nStato As Integer                    'Stato della maschera
 
     ''' <summary>
@@ -70,10 +54,6 @@ Partial Public Class FRMMGARTI_F
     ''' </summary>
     Private components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' The constructor assigns none of the WithEvents fields, so they stay Nothing until set
-    ''' elsewhere. Handlers for their events cannot fire before that.
-    ''' </summary>
     Public Sub New()
     End Sub
 
@@ -567,14 +547,9 @@ Partial Public Class FRMMGARTI_F
     ''' Clean up any resources being used.
     ''' </summary>
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' Components are released only on an explicit Dispose. During finalization other managed
-        ' objects may already have been collected, so they are not touched. The Nothing check
-        ' covers a form whose designer never created a container.
         If disposing AndAlso components IsNot Nothing Then
             components.Dispose()
         End If
-        ' The base Dispose runs on every path, including finalization and a missing container.
-        ' Skipping it would leave the base form's handles and resources unreleased.
         MyBase.Dispose(disposing)
     End Sub
 
